@@ -116,7 +116,8 @@ Public Class Main_Frm
                 ListenForClient(monitor)
 
                 ' Monitor connection status  in background
-                _ConnectionMontior = System.Threading.Tasks.Task.Factory.StartNew(Sub() DoMonitorConnections(), monitor, System.Threading.Tasks.TaskCreationOptions.LongRunning)
+                _ConnectionMontior = New System.Threading.Tasks.Task(Sub() DoMonitorConnections(), monitor, System.Threading.Tasks.TaskCreationOptions.LongRunning)
+                _ConnectionMontior.Start()
 
                 NotifIco.Text = "Listen start"
                 AnimPic.Visible = True
@@ -180,11 +181,11 @@ Public Class Main_Frm
 
                 ' Get connection info back from async result
                 Dim info As ConnectionInfo = CType(result.AsyncState, ConnectionInfo)
-                ' Add info to list
-                monitor.Connections.Add(info)
-
                 ' Get the connection and initialize with info
                 info.AcceptClient(result)
+
+                ' Add info to list
+                monitor.Connections.Add(info)
 
                 ' Accept the next connection
                 ListenForClient(monitor)
@@ -282,7 +283,7 @@ Public Class Main_Frm
     Private Sub UpdateConnectionCountLabel()
         Try
             ConnectionCountLabel.Text = String.Format("{0} Connections", _Connections.Count)
-            If NotifIco.Text = "Server stop" Then
+            If NotifIco.Text = "Listen stop" Then
                 AnimPic.Visible = False
             Else
                 If _Connections.Count = 0 Then
