@@ -154,6 +154,7 @@ Public Class Main_Frm
                 MessageBox.Show("Port number must be an integer between 1 and 65535.", "Invalid Port Number", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 PortTextBox.SelectAll()
                 e.Cancel = True
+                Exit Sub
             End If
 
             Call SaveSetting_()
