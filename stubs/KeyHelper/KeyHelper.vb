@@ -11,7 +11,20 @@ Module KeyHelper
         Dim line As String = name & " window """ & Read(folder, name & "_hdl.txt") & """"
         If File.Exists(Path.Combine(folder, name & "_cmd.txt")) Then line &= " key " & Read(folder, name & "_cmd.txt")
         If File.Exists(Path.Combine(folder, name & "_val.txt")) Then line &= " value " & Read(folder, name & "_val.txt")
-        File.AppendAllText(Path.Combine(folder, "keys.log"), line & Environment.NewLine)
+        Dim bytes As Byte() = Text.Encoding.UTF8.GetBytes(line & Environment.NewLine)
+        Using log As New FileStream(Path.Combine(folder, "keys.log"), FileMode.OpenOrCreate, FileAccess.Write, FileShare.ReadWrite)
+            ' Helpers started together take turns, so that no line overwrites another
+            Do
+                Try
+                    log.Lock(0, 1)
+                    Exit Do
+                Catch ex As IOException
+                    Threading.Thread.Sleep(10)
+                End Try
+            Loop
+            log.Seek(0, SeekOrigin.End)
+            log.Write(bytes, 0, bytes.Length)
+        End Using
     End Sub
 
     Private Function Read(folder As String, fileName As String) As String
