@@ -575,8 +575,9 @@ Public Class Main_Frm
                                              FolderTemp & "\" & NameFihUpdtSave)
 
             Dim objreader As New System.IO.StreamReader(FolderTemp & "\" & NameFihUpdtSave, System.Text.Encoding.Default)
-            VerifUpdateWeb = objreader.ReadToEnd
+            Dim TxtUpdateWeb As String = objreader.ReadToEnd
             objreader.Close()
+            VerifUpdateWeb = TxtUpdateWeb
 
             If Not VerifUpdateWeb = VersionUpdt Then
 
@@ -584,7 +585,7 @@ Public Class Main_Frm
 
             End If
 
-        Catch wb As WebException
+        Catch wb As Exception When TypeOf wb Is WebException OrElse TypeOf wb Is InvalidCastException
             File.Create(FolderTemp & "\" & NameFihUpdtSave).Close()
 
             MessageBox.Show(messageUPDTerror, messageVerifUpdt, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -604,8 +605,9 @@ Public Class Main_Frm
                                              FolderTemp & "\" & NameFihUpdtSave)
 
             Dim objreader As New StreamReader(FolderTemp & "\" & NameFihUpdtSave, System.Text.Encoding.Default)
-            VerifUpdateWeb = objreader.ReadToEnd
+            Dim TxtUpdateWeb As String = objreader.ReadToEnd
             objreader.Close()
+            VerifUpdateWeb = TxtUpdateWeb
 
 
             If Not VerifUpdateWeb = VersionUpdt Then
@@ -618,7 +620,7 @@ Public Class Main_Frm
 
             End If
 
-        Catch wb As WebException
+        Catch wb As Exception When TypeOf wb Is WebException OrElse TypeOf wb Is InvalidCastException
             File.Create(FolderTemp & "\" & NameFihUpdtSave).Close()
 
             MessageBox.Show(messageUPDTerror, messageVerifUpdt, MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -53,10 +53,14 @@ Public Class MainFrmTests
                 File.WriteAllText(versionFile, "8")
                 Try
                     main.VerifyUpdate_Mnu.PerformClick()
+                    ' A page that holds no version number, such as a network's sign-in page
+                    File.WriteAllText(versionFile, "<html>")
+                    main.VerifyUpdate_Mnu.PerformClick()
                 Finally
                     File.WriteAllText(versionFile, "7")
                 End Try
-                Assert.Equal({"No update", "Update For ControlGearth available, download now ?"}, Boxes)
+                Assert.Equal({"No update", "Update For ControlGearth available, download now ?",
+                              "You are not connected to internet. Verify update is not possible."}, Boxes)
             End Sub)
     End Sub
 End Class
