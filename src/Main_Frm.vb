@@ -43,7 +43,7 @@ Public Class Main_Frm
             If Not System.IO.File.Exists(RepDir & "\start") Then
                 Me.Opacity = 0
                 SelectSoftStart_Frm.Show()
-                System.IO.File.Create(RepDir & "\start")
+                System.IO.File.Create(RepDir & "\start").Close()
             End If
 
             UpdateVerif()
@@ -107,9 +107,9 @@ Public Class Main_Frm
     Private Sub START_STOP_Serv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles START_STOP_Serv.Click
         Try
             If START_STOP_Serv.Text = "START" Then
-                START_STOP_Serv.Text = "STOP"
                 _Listener = New TcpListener(System.Net.IPAddress.Any, CInt(PortTextBox.Text))
                 _Listener.Start()
+                START_STOP_Serv.Text = "STOP"
 
                 Dim monitor As MonitorInfo = New MonitorInfo(_Listener, _Connections)
                 ' Begin accepting clients from the listener
@@ -186,7 +186,9 @@ Public Class Main_Frm
                 info.AcceptClient(result)
 
                 ' Add info to list
-                monitor.Connections.Add(info)
+                SyncLock monitor.Connections
+                    monitor.Connections.Add(info)
+                End SyncLock
 
                 ' Accept the next connection
                 ListenForClient(monitor)
@@ -243,7 +245,9 @@ Public Class Main_Frm
 
                     Else
                         ' Remove connection that are no longer connected
-                        monitor.Connections.Remove(info)
+                        SyncLock monitor.Connections
+                            monitor.Connections.Remove(info)
+                        End SyncLock
                         count += 1
                     End If
                 Next
