@@ -11,7 +11,7 @@ Public Class Main_Frm
 
     Private _Listener As TcpListener
     Private _Connections As New List(Of ConnectionInfo)
-    Private _ConnectionMontior As System.Threading.Tasks.Task
+    Private _ConnectionMonitor As System.Threading.Tasks.Task
 
 
     Private ColorTxt As Integer = 0
@@ -116,8 +116,8 @@ Public Class Main_Frm
                 ListenForClient(monitor)
 
                 ' Monitor connection status  in background
-                _ConnectionMontior = New System.Threading.Tasks.Task(Sub() DoMonitorConnections(), monitor, System.Threading.Tasks.TaskCreationOptions.LongRunning)
-                _ConnectionMontior.Start()
+                _ConnectionMonitor = New System.Threading.Tasks.Task(Sub() DoMonitorConnections(), monitor, System.Threading.Tasks.TaskCreationOptions.LongRunning)
+                _ConnectionMonitor.Start()
 
                 NotifIco.Text = "Listen start"
                 AnimPic.Visible = True
@@ -127,7 +127,7 @@ Public Class Main_Frm
                 START_STOP_Serv.ForeColor = Color.Red
             Else
                 START_STOP_Serv.Text = "START"
-                Dim monitor As MonitorInfo = _ConnectionMontior.AsyncState
+                Dim monitor As MonitorInfo = _ConnectionMonitor.AsyncState
                 monitor.Cancel = True
                 _Listener.Stop()
                 _Listener = Nothing
@@ -177,7 +177,7 @@ Public Class Main_Frm
     Private Sub DoAcceptClient(ByVal result As IAsyncResult)
         Try
             ' See if socket still valid - may have been requested to cancel in meantime
-            Dim monitor As MonitorInfo = _ConnectionMontior.AsyncState
+            Dim monitor As MonitorInfo = _ConnectionMonitor.AsyncState
             If monitor.Listener IsNot Nothing AndAlso Not monitor.Cancel Then
 
                 ' Get connection info back from async result
@@ -213,7 +213,7 @@ Public Class Main_Frm
             Dim updateMethod As New System.Action(AddressOf UpdateConnectionCountLabel)
 
             ' Save copy of monitor info
-            Dim monitor As MonitorInfo = _ConnectionMontior.AsyncState
+            Dim monitor As MonitorInfo = _ConnectionMonitor.AsyncState
 
             ' Notify UI
             Invoke(heartbeatMethod, "Monitor Started")
@@ -256,7 +256,7 @@ Public Class Main_Frm
                 If count > 0 Then Invoke(updateMethod)
 
                 ' Wait for a little while before checking for changes again
-                _ConnectionMontior.Wait(1)
+                _ConnectionMonitor.Wait(1)
             Loop Until monitor.Cancel
 
             For Each info As ConnectionInfo In monitor.Connections
@@ -269,7 +269,7 @@ Public Class Main_Frm
             Invoke(heartbeatMethod, "Monitor Stopped")
         Catch ex As Exception
             START_STOP_Serv.Text = "START"
-            Dim monitor As MonitorInfo = _ConnectionMontior.AsyncState
+            Dim monitor As MonitorInfo = _ConnectionMonitor.AsyncState
             monitor.Cancel = True
             _Listener.Stop()
             _Listener = Nothing
