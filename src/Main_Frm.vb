@@ -310,10 +310,7 @@ Public Class Main_Frm
     Private Sub AppendOutput(ByVal message As String)
         Try
             'Test alert receive for identifié command
-            Dim strAlert As String = ""
-            Dim chAlert As String = message
-            strAlert &= chAlert.Substring(0, 10)
-            Select Case strAlert
+            Select Case message.Substring(0, 10)
                 Case "VDGEARTHx_"
                     Dim CMD_Value As String
                     CMD_Value = message
@@ -362,8 +359,7 @@ Public Class Main_Frm
     End Sub
 
     Private Sub KMLFILESx_Recept(ByVal MessageRecept As String)
-        Dim NameFile As String = MessageRecept
-        Process.Start(RepDir & "kmlfiles\" & NameFile & ".kmz")
+        Process.Start(RepDir & "kmlfiles\" & MessageRecept & ".kmz")
     End Sub
 
     Private Sub GGEARTHxx_Recept(ByVal MessageRecept As String)
@@ -686,7 +682,6 @@ Public Class Main_Frm
     Public Function AlertERROR(ByVal numERROR As String, ByVal NotifERROR As String) As String
 
         Dim Retour_Txt = "ControlGearth has encountered a problem! A report was created." & vbCrLf & vbCrLf & "The program will continue. Disconnect App Mobile and Reconnect. Sorry."
-        Dim Retour_Err_Num = numERROR
 
         Dim File As StreamWriter
         File = System.IO.File.AppendText(RepDir & "errorFile.log")
@@ -707,7 +702,7 @@ Public Class Main_Frm
         'Fermer le fichier
         File.Close()
         MessageBox.Show(Retour_Txt, "ControlGearth - Error -", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-        Return Retour_Err_Num
+        Return numERROR
     End Function
 
 #End Region
