@@ -24,7 +24,7 @@ Partial Class Main_Frm
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Main_Frm))
-        Me.SortieCMD_Rtb = New System.Windows.Forms.Label()
+        Me.SortieCMD_Lbl = New System.Windows.Forms.Label()
         Me.NotifIco = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.MenuICO = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.Visible_Mnu = New System.Windows.Forms.ToolStripMenuItem()
@@ -59,17 +59,17 @@ Partial Class Main_Frm
         Me.Main_Mnu.SuspendLayout()
         Me.SuspendLayout()
         '
-        'SortieCMD_Rtb
+        'SortieCMD_Lbl
         '
-        Me.SortieCMD_Rtb.BackColor = System.Drawing.Color.White
-        Me.SortieCMD_Rtb.Font = New System.Drawing.Font("Lucida Console", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.SortieCMD_Rtb.ForeColor = System.Drawing.Color.DarkOliveGreen
-        Me.SortieCMD_Rtb.Location = New System.Drawing.Point(14, 283)
-        Me.SortieCMD_Rtb.Name = "SortieCMD_Rtb"
-        Me.SortieCMD_Rtb.Size = New System.Drawing.Size(232, 22)
-        Me.SortieCMD_Rtb.TabIndex = 19
-        Me.SortieCMD_Rtb.Text = "command"
-        Me.SortieCMD_Rtb.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.SortieCMD_Lbl.BackColor = System.Drawing.Color.White
+        Me.SortieCMD_Lbl.Font = New System.Drawing.Font("Lucida Console", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.SortieCMD_Lbl.ForeColor = System.Drawing.Color.DarkOliveGreen
+        Me.SortieCMD_Lbl.Location = New System.Drawing.Point(14, 283)
+        Me.SortieCMD_Lbl.Name = "SortieCMD_Lbl"
+        Me.SortieCMD_Lbl.Size = New System.Drawing.Size(232, 22)
+        Me.SortieCMD_Lbl.TabIndex = 19
+        Me.SortieCMD_Lbl.Text = "command"
+        Me.SortieCMD_Lbl.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'NotifIco
         '
@@ -306,7 +306,7 @@ Partial Class Main_Frm
         Me.Controls.Add(Me.START_STOP_Serv)
         Me.Controls.Add(Me.Txt_1_Lbl)
         Me.Controls.Add(Me.PortTextBox)
-        Me.Controls.Add(Me.SortieCMD_Rtb)
+        Me.Controls.Add(Me.SortieCMD_Lbl)
         Me.Controls.Add(Me.AnimPic)
         Me.Controls.Add(Me.StatS_Str)
         Me.Controls.Add(Me.Main_Mnu)
@@ -331,7 +331,7 @@ Partial Class Main_Frm
 
     End Sub
 
-    Friend WithEvents SortieCMD_Rtb As Label
+    Friend WithEvents SortieCMD_Lbl As Label
     Friend WithEvents AnimPic As PictureBox
     Friend WithEvents TTpBox As ToolTip
     Friend WithEvents NotifIco As NotifyIcon

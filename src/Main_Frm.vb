@@ -321,7 +321,7 @@ Public Class Main_Frm
                     ObjCmd.Write(CMD_Value)
                     ObjCmd.Close()
 
-                    SortieCMD_Rtb.Text = "Value Left/Right: " & CMD_Value
+                    SortieCMD_Lbl.Text = "Value Left/Right: " & CMD_Value
 
                 Case "VAREARTHx_"
                     Dim CMD_Val As String
@@ -333,14 +333,14 @@ Public Class Main_Frm
                     ObjCmd.Write(CMD_Val)
                     ObjCmd.Close()
 
-                    SortieCMD_Rtb.Text = "Value Back/Forward: " & CMD_Val
+                    SortieCMD_Lbl.Text = "Value Back/Forward: " & CMD_Val
 
                 Case "KMLFILESx_"
                     Dim MessageAffiche As String
                     MessageAffiche = message
                     MessageAffiche = Replace(MessageAffiche, "KMLFILESx_", "")
                     MessageAffiche = Replace(MessageAffiche, ".", "")
-                    SortieCMD_Rtb.Text = "Place " & MessageAffiche
+                    SortieCMD_Lbl.Text = "Place " & MessageAffiche
                     KMLFILESx_Recept(MessageAffiche)
 
                 Case "GGEARTHxx_"
@@ -348,7 +348,7 @@ Public Class Main_Frm
                     MessageAffiche = message
                     MessageAffiche = Replace(MessageAffiche, "GGEARTHxx_", "")
                     MessageAffiche = Replace(MessageAffiche, ".", "")
-                    SortieCMD_Rtb.Text = MessageAffiche
+                    SortieCMD_Lbl.Text = MessageAffiche
                     GGEARTHxx_Recept(MessageAffiche)
 
 

@@ -95,6 +95,6 @@ Module UI
     Sub Send(main As obnoNix.Main_Frm, phone As TcpClient, command As String, shown As String)
         Dim bytes As Byte() = Text.Encoding.UTF8.GetBytes(command)
         phone.GetStream.Write(bytes, 0, bytes.Length)
-        Assert.True(WaitFor(Function() main.SortieCMD_Rtb.Text = shown), main.SortieCMD_Rtb.Text)
+        Assert.True(WaitFor(Function() main.SortieCMD_Lbl.Text = shown), main.SortieCMD_Lbl.Text)
     End Sub
 End Module
